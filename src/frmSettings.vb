@@ -30,6 +30,7 @@ Public Class frmSettings
             ' Abort lets the caller tell a missing INI setting apart from a normal close.
             DialogResult = System.Windows.Forms.DialogResult.Abort
             Me.Close()
+            Exit Sub
         End If
         ' Paints the form before the database read blocks the UI thread.
         Me.Refresh()

@@ -4,7 +4,7 @@ Imports System.Runtime.InteropServices
 Imports System.Data.OleDb
 Imports System.IO
 
-Module mdlEmailSub
+Public Module mdlEmailSub
 
 #Region "Windows API"
 
