@@ -40,16 +40,20 @@ Namespace FarPoint.Win.Spread
             End Get
             Set(ByVal value As Boolean)
                 editPermanent = value
-                For Each sheet As SheetView In Sheets
-                    sheet.Grid.EditMode = If(value, DataGridViewEditMode.EditOnEnter, DataGridViewEditMode.EditOnKeystrokeOrF2)
-                Next
+                ApplyEditMode()
             End Set
         End Property
+
+        Friend Sub ApplyEditMode()
+            For Each sheet As SheetView In Sheets.Items
+                sheet.Grid.EditMode = If(editPermanent, DataGridViewEditMode.EditOnEnter, DataGridViewEditMode.EditOnKeystrokeOrF2)
+            Next
+        End Sub
 
         ''' <summary>The control that edits the current cell while it is in edit mode.</summary>
         Public ReadOnly Property EditingControl As Control
             Get
-                Return If(Sheets.Count = 0, Nothing, Sheets(0).Grid.Editor)
+                Return If(Sheets.Items.Count = 0, Nothing, Sheets(0).Grid.Editor)
             End Get
         End Property
 
@@ -74,23 +78,28 @@ Namespace FarPoint.Win.Spread
     End Class
 
     Public Class SheetViewCollection
-        Inherits List(Of SheetView)
-
         Private ReadOnly owner As FpSpread
+        Friend ReadOnly Items As New List(Of SheetView)
 
         Friend Sub New(ByVal owner As FpSpread)
             Me.owner = owner
         End Sub
 
-        Public Overloads Sub AddRange(ByVal sheets As SheetView())
+        Default Public ReadOnly Property Item(ByVal index As Integer) As SheetView
+            Get
+                Return Items(index)
+            End Get
+        End Property
+
+        ''' <summary>The first sheet is the one shown.</summary>
+        Public Sub AddRange(ByVal sheets As SheetView())
             For Each sheet As SheetView In sheets
                 sheet.Grid.Owner = owner
-                Add(sheet)
+                Items.Add(sheet)
             Next
-            Dim first As SheetView = Me(0)
-            first.Grid.Dock = DockStyle.Fill
-            owner.Controls.Add(first.Grid)
-            owner.EditModePermanent = owner.EditModePermanent
+            Items(0).Grid.Dock = DockStyle.Fill
+            owner.Controls.Add(Items(0).Grid)
+            owner.ApplyEditMode()
         End Sub
     End Class
 
@@ -181,6 +190,7 @@ Namespace FarPoint.Win.Spread
 
         ''' <summary>Headers, widths, MaxLength and Locked, as the designer left them.</summary>
         Private Sub ApplyColumns()
+            If RowHeader.Columns.Get(0).Width > 0 Then Grid.RowHeadersWidth = CInt(RowHeader.Columns.Get(0).Width)
             For c As Integer = 0 To Grid.ColumnCount - 1
                 Dim column As Column = Columns.Get(c)
                 Dim gridColumn As DataGridViewTextBoxColumn = CType(Grid.Columns(c), DataGridViewTextBoxColumn)
@@ -214,7 +224,6 @@ Namespace FarPoint.Win.Spread
             Me.sheet = sheet
             AllowUserToAddRows = False
             AllowUserToDeleteRows = False
-            RowHeadersWidth = 18
         End Sub
 
         ''' <summary>A column with CanFocus = False never takes the current cell.</summary>
@@ -363,20 +372,20 @@ Namespace FarPoint.Win.Spread
     End Class
 
     Public Class FpScrollBarButtonCollection
-        Public ReadOnly Property Buttons As String
+        Private ReadOnly buttons As String
 
         Public Sub New(ByVal buttons As String)
-            Me.Buttons = buttons
+            Me.buttons = buttons
         End Sub
     End Class
 
     Public Class GridLine
-        Public ReadOnly Property Type As GridLineType
-        Public ReadOnly Property Color As Color
+        Private ReadOnly type As GridLineType
+        Private ReadOnly color As Color
 
         Public Sub New(ByVal type As GridLineType, ByVal color As Color)
-            Me.Type = type
-            Me.Color = color
+            Me.type = type
+            Me.color = color
         End Sub
     End Class
 

@@ -26,6 +26,19 @@ Public Class FormTests
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor, {New KeyPressEventArgs(ChrW(13))})
     End Sub
 
+    Private Shared Function NewDialog(ByVal dialog As Integer) As Form
+        Return If(dialog = 1, New frmSettings(), If(dialog = 2, CType(New frmSettings2(), Form), New frmSettings3()))
+    End Function
+
+    Private Shared Iterator Function Descendants(ByVal parent As Control) As IEnumerable(Of Control)
+        For Each child As Control In parent.Controls
+            Yield child
+            For Each grandchild As Control In Descendants(child)
+                Yield grandchild
+            Next
+        Next
+    End Function
+
     Private Shared Function ShipRows(ByVal db As TestDb) As String
         Return db.Rows("SELECT * FROM EMAIL_INF2 ORDER BY SHIP_CODE")
     End Function
@@ -68,22 +81,6 @@ Public Class FormTests
         Assert.Equal("0,2", afterEnter)
         Assert.Equal("\\Mailbox\Sent", db.Rows("SELECT PRF FROM EMAIL_INF1 WHERE ID = 1"))
         Assert.Equal("S001|new@ship|cc1@ship|cc2@ship|cc3@ship" & vbLf & "S002|to2@ship|||", ShipRows(db))
-    End Sub
-
-    <Fact>
-    Public Sub SettingsCloseWritesNothing()
-        Dim db As TestDb = TestDb.WithUserAndShips()
-        Dim before As String = db.Rows("SELECT * FROM EMAIL_INF1") & ShipRows(db)
-        Dim form As New frmSettings()
-
-        Dim result As DialogResult = TestDb.Show(form, Sub()
-                                                           form.txtMBoxName.Text = "changed"
-                                                           form.sprData_Sheet1.SetValue(0, 1, "changed")
-                                                           form.btnClose.PerformClick()
-                                                       End Sub)
-
-        Assert.Equal(DialogResult.OK, result)
-        Assert.Equal(before, db.Rows("SELECT * FROM EMAIL_INF1") & ShipRows(db))
     End Sub
 
     <Fact>
@@ -133,7 +130,7 @@ Public Class FormTests
     Public Sub EachDialogAbortsWithNoDbPath(ByVal dialog As Integer)
         Dim db As New TestDb(withPath:=False)
         Dim stamp As DateTime = File.GetLastWriteTimeUtc(db.Folder & "EmailInf.mdb")
-        Dim form As Form = If(dialog = 1, New frmSettings(), If(dialog = 2, CType(New frmSettings2(), Form), New frmSettings3()))
+        Dim form As Form = NewDialog(dialog)
         Dim message As Func(Of String) = TestDb.Answer(glbAPPTITLE, AddressOf TestDb.PressOK)
         Dim thrown As Exception = Nothing
         Dim record As Threading.ThreadExceptionEventHandler = Sub(sender, e) thrown = e.Exception
@@ -168,21 +165,6 @@ Public Class FormTests
 
         Assert.Equal("pop.example.com|995|popuser|poppass|15|True", shown)
         Assert.Equal("user2|pass2|pop2.example.com|110|True|30|mars@example.com", db.Rows("SELECT * FROM EMAIL_INF3"))
-    End Sub
-
-    <Fact>
-    Public Sub Settings2CloseWritesNothing()
-        Dim db As TestDb = TestDb.WithUserAndShips()
-        Dim before As String = db.Rows("SELECT * FROM EMAIL_INF3")
-        Dim form As New frmSettings2()
-
-        Dim result As DialogResult = TestDb.Show(form, Sub()
-                                                           form.txtMsvrAddr.Text = "changed"
-                                                           form.btnClose.PerformClick()
-                                                       End Sub)
-
-        Assert.Equal(DialogResult.OK, result)
-        Assert.Equal(before, db.Rows("SELECT * FROM EMAIL_INF3"))
     End Sub
 
     <Fact>
@@ -230,19 +212,25 @@ Public Class FormTests
         Assert.Equal("pop2.example.com|110", db.Rows("SELECT MAILSRV, PORT FROM EMAIL_INF3"))
     End Sub
 
-    <Fact>
-    Public Sub Settings3CloseWritesNothing()
+    <Theory>
+    <InlineData(1)>
+    <InlineData(2)>
+    <InlineData(3)>
+    Public Sub CloseWithoutSaveWritesNothing(ByVal dialog As Integer)
         Dim db As TestDb = TestDb.WithUserAndShips()
-        Dim before As String = db.Rows("SELECT * FROM EMAIL_INF1") & ShipRows(db) & db.Rows("SELECT * FROM EMAIL_INF3")
-        Dim form As New frmSettings3()
+        Dim tables As Func(Of String) = Function() db.Rows("SELECT * FROM EMAIL_INF1") & ShipRows(db) & db.Rows("SELECT * FROM EMAIL_INF3")
+        Dim before As String = tables()
+        Dim form As Form = NewDialog(dialog)
 
-        TestDb.Show(form, Sub()
-                              form.txtMsvrAddrS.Text = "changed"
-                              form.sprData_Sheet1.SetValue(0, 1, "changed")
-                              form.btnClose.PerformClick()
-                          End Sub)
+        Dim result As DialogResult = TestDb.Show(form, Sub()
+                                                           For Each box As TextBox In Descendants(form).OfType(Of TextBox)()
+                                                               box.Text = "changed"
+                                                           Next
+                                                           CType(form.Controls.Find("btnClose", True).Single(), Button).PerformClick()
+                                                       End Sub)
 
-        Assert.Equal(before, db.Rows("SELECT * FROM EMAIL_INF1") & ShipRows(db) & db.Rows("SELECT * FROM EMAIL_INF3"))
+        Assert.Equal(DialogResult.OK, result)
+        Assert.Equal(before, tables())
     End Sub
 
 End Class
