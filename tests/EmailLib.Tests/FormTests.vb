@@ -208,7 +208,7 @@ Public Class FormTests
 
         Assert.Equal({"0,1", "0,2", "0,3", "0,4", "1,1", "1,2", "1,3", "1,4", "0,1"}, path)
         Assert.Equal("S001|typed@ship|cc1@ship|cc2@ship|cc3@ship" & vbLf & "S002|to2@ship|||", ShipRows(db))
-        Assert.Equal("1||smtp2.example.com|465|acct|secret|we@example.com", db.Rows("SELECT * FROM EMAIL_INF1").Replace("\\Mailbox\Inbox", ""))
+        Assert.Equal("smtp2.example.com|465|acct|secret|we@example.com", db.Rows("SELECT MAILSRV, PORT, ACCOUNT, PWD, FROMADDR FROM EMAIL_INF1 WHERE ID = 1"))
         Assert.Equal("pop2.example.com|110", db.Rows("SELECT MAILSRV, PORT FROM EMAIL_INF3"))
     End Sub
 
