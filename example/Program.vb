@@ -17,11 +17,17 @@ Module Program
 
         Select Case args(3)
             Case "1"
-                Console.WriteLine(New frmSettings().ShowDialog().ToString())
+                Using form As New frmSettings()
+                    Console.WriteLine(form.ShowDialog().ToString())
+                End Using
             Case "2"
-                Console.WriteLine(New frmSettings2().ShowDialog().ToString())
+                Using form As New frmSettings2()
+                    Console.WriteLine(form.ShowDialog().ToString())
+                End Using
             Case "3"
-                Console.WriteLine(New frmSettings3().ShowDialog().ToString())
+                Using form As New frmSettings3()
+                    Console.WriteLine(form.ShowDialog().ToString())
+                End Using
             Case "info"
                 Console.WriteLine("GetEmailInfo(1) = {0}: PRF={1} USER_ACCT={2} USER_PWD={3} MSVR_NAME={4} MSVR_PORT={5}",
                                   GetEmailInfo(1), parm_EMAIL_PRF, parm_USER_ACCT, parm_USER_PWD, parm_MSVR_NAME, parm_MSVR_PORT)
