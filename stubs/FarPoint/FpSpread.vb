@@ -259,6 +259,8 @@ Namespace FarPoint.Win.Spread
         Protected Overrides Sub OnEditingControlShowing(ByVal e As DataGridViewEditingControlShowingEventArgs)
             MyBase.OnEditingControlShowing(e)
             Editor = e.Control
+            ' Mono leaves the column's MaxInputLength off its cells, so the editor takes it here.
+            If TypeOf Editor Is TextBox Then CType(Editor, TextBox).MaxLength = CType(Columns(CurrentCell.ColumnIndex), DataGridViewTextBoxColumn).MaxInputLength
             If Owner IsNot Nothing Then Owner.OnEditModeOn()
         End Sub
 

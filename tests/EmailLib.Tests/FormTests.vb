@@ -18,11 +18,17 @@ Public Class FormTests
         Return sheet.ActiveRowIndex & "," & sheet.ActiveColumnIndex
     End Function
 
-    ''' <summary>Types into the cell being edited, then presses Enter there: the key reaches the
-    ''' spread's editing control as its KeyPress.</summary>
+    ''' <summary>Types into the cell being edited, a key at a time, then presses Enter there: the
+    ''' Enter key reaches the spread's editing control as its KeyPress.</summary>
     Private Shared Sub TypeEnter(ByVal form As Form, Optional ByVal text As String = Nothing)
         Dim editor As Control = form.Controls.OfType(Of FpSpread)().Single().EditingControl
-        If text IsNot Nothing Then editor.Text = text
+        If text IsNot Nothing Then
+            editor.Text = ""
+            For Each key As Char In text
+                ' WM_CHAR, as a typed key comes to the text box, which stops it at its MaxLength.
+                GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor, {Message.Create(editor.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
+            Next
+        End If
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor, {New KeyPressEventArgs(ChrW(13))})
     End Sub
 
@@ -72,7 +78,7 @@ Public Class FormTests
 
         Dim result As DialogResult = TestDb.Show(form, Sub()
                                                            form.txtMBoxName.Text = "\\Mailbox\Sent"
-                                                           TypeEnter(form, "new@ship")
+                                                           TypeEnter(form, "captain.of.the.first.ship.in.the.fleet@ship")
                                                            afterEnter = Active(form.sprData_Sheet1)
                                                            form.btnSave.PerformClick()
                                                        End Sub)
@@ -80,7 +86,7 @@ Public Class FormTests
         Assert.Equal(DialogResult.OK, result)
         Assert.Equal("0,2", afterEnter)
         Assert.Equal("\\Mailbox\Sent", db.Rows("SELECT PRF FROM EMAIL_INF1 WHERE ID = 1"))
-        Assert.Equal("S001|new@ship|cc1@ship|cc2@ship|cc3@ship" & vbLf & "S002|to2@ship|||", ShipRows(db))
+        Assert.Equal("S001|captain.of.the.first.ship.in.the.fleet@s|cc1@ship|cc2@ship|cc3@ship" & vbLf & "S002|to2@ship|||", ShipRows(db))
     End Sub
 
     <Fact>
