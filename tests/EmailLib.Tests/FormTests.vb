@@ -24,9 +24,10 @@ Public Class FormTests
         Dim editor As Control = form.Controls.OfType(Of FpSpread)().Single().EditingControl
         If text IsNot Nothing Then
             editor.Text = ""
+            Dim wndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             For Each key As Char In text
                 ' WM_CHAR, as a typed key comes to the text box, which stops it at its MaxLength.
-                GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor, {Message.Create(editor.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
+                wndProc.Invoke(editor, {Message.Create(editor.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
             Next
         End If
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor, {New KeyPressEventArgs(ChrW(13))})
