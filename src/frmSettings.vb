@@ -210,40 +210,46 @@ Public Class frmSettings
                 "Data Source=" & DBPath & glbEmailinfDB & ";" & _
                 "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         cnDBConnect.Open()
-        cmDBCommand.Connection = cnDBConnect
+        Try
+            cmDBCommand.Connection = cnDBConnect
+            ' The save is one transaction. If a statement throws, Close in Finally rolls it back,
+            ' so the EMAIL_INF2 rows deleted below are not lost.
+            cmDBCommand.Transaction = cnDBConnect.BeginTransaction()
 
-        '   UPDATE DATA
-        cmDBCommand.CommandText = "UPDATE EMAIL_INF1 SET PRF=?" & _
-                " WHERE [ID]=?;"
-        cmDBCommand.Parameters.AddWithValue("@PRF", txtMBoxName.Text)
-        cmDBCommand.Parameters.AddWithValue("@ID", cmdUserN)
-        cmDBCommand.ExecuteNonQuery()
-        cmDBCommand.Parameters.Clear()
-
-        ' Every EMAIL_INF2 row is deleted and the whole grid is re-inserted, so the grid must hold
-        ' the complete table when saving. The mail box update above runs first.
-        cmDBCommand.CommandText = "DELETE * FROM EMAIL_INF2"
-        cmDBCommand.ExecuteNonQuery()
-        For iRowCnt = 0 To sprData.Sheets(0).RowCount - 1
-            '   Insert Row
-            cmDBCommand.CommandText = "INSERT INTO EMAIL_INF2 (SHIP_CODE, [To], CC1, CC2, CC3)"
-            cmDBCommand.CommandText &= "VALUES (?, ?, ?, ?, ?)"
-            ' OLE DB binds "?" placeholders by position, not by name. Parameters are cleared on
-            ' every row so exactly five are bound, in the same order as the column list.
-            cmDBCommand.Parameters.Clear()
-            ' Convert.ToString turns an empty cell (Nothing) into "", so blank addresses are
-            ' stored as empty strings, not NULL.
-            cmDBCommand.Parameters.AddWithValue("@SHIP_CODE", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 0)))
-            cmDBCommand.Parameters.AddWithValue("@To", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 1)))
-            cmDBCommand.Parameters.AddWithValue("@CC1", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 2)))
-            cmDBCommand.Parameters.AddWithValue("@CC2", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 3)))
-            cmDBCommand.Parameters.AddWithValue("@CC3", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 4)))
+            '   UPDATE DATA
+            cmDBCommand.CommandText = "UPDATE EMAIL_INF1 SET PRF=?" & _
+                    " WHERE [ID]=?;"
+            cmDBCommand.Parameters.AddWithValue("@PRF", txtMBoxName.Text)
+            cmDBCommand.Parameters.AddWithValue("@ID", cmdUserN)
             cmDBCommand.ExecuteNonQuery()
-        Next
+            cmDBCommand.Parameters.Clear()
 
-        '   Close DataBase
-        cnDBConnect.Close()
-        cmDBCommand.Dispose()
-        cnDBConnect.Dispose()
+            ' Every EMAIL_INF2 row is deleted and the whole grid is re-inserted, so the grid must hold
+            ' the complete table when saving. The mail box update above runs first.
+            cmDBCommand.CommandText = "DELETE * FROM EMAIL_INF2"
+            cmDBCommand.ExecuteNonQuery()
+            For iRowCnt = 0 To sprData.Sheets(0).RowCount - 1
+                '   Insert Row
+                cmDBCommand.CommandText = "INSERT INTO EMAIL_INF2 (SHIP_CODE, [To], CC1, CC2, CC3)"
+                cmDBCommand.CommandText &= "VALUES (?, ?, ?, ?, ?)"
+                ' OLE DB binds "?" placeholders by position, not by name. Parameters are cleared on
+                ' every row so exactly five are bound, in the same order as the column list.
+                cmDBCommand.Parameters.Clear()
+                ' Convert.ToString turns an empty cell (Nothing) into "", so blank addresses are
+                ' stored as empty strings, not NULL.
+                cmDBCommand.Parameters.AddWithValue("@SHIP_CODE", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 0)))
+                cmDBCommand.Parameters.AddWithValue("@To", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 1)))
+                cmDBCommand.Parameters.AddWithValue("@CC1", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 2)))
+                cmDBCommand.Parameters.AddWithValue("@CC2", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 3)))
+                cmDBCommand.Parameters.AddWithValue("@CC3", Convert.ToString(sprData.Sheets(0).GetValue(iRowCnt, 4)))
+                cmDBCommand.ExecuteNonQuery()
+            Next
+            cmDBCommand.Transaction.Commit()
+        Finally
+            '   Close DataBase
+            cnDBConnect.Close()
+            cmDBCommand.Dispose()
+            cnDBConnect.Dispose()
+        End Try
     End Sub
 End Class

@@ -107,35 +107,38 @@ Public Class frmSettings2
         objCon.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DBPath & glbEmailinfDB & _
         ";Jet OLEDB:Database Password=<DB_PASSWORD>;"
         objCon.Open()
+        Try
 
-        '接続オブジェクト設定
-        objCmd.Connection = objCon
+            '接続オブジェクト設定
+            objCmd.Connection = objCon
 
-        ' SQLの設定
-        objCmd.CommandText = "UPDATE EMAIL_INF3 SET "
+            ' SQLの設定
+            objCmd.CommandText = "UPDATE EMAIL_INF3 SET "
 
-        ' Only numeric values from the controls are joined into the text. The strings go through
-        ' parameters.
-        objCmd.CommandText &= "IMP_AUTO=" & _
-                                    IIf(rbtnExpAuto.Checked = True, "TRUE", "FALSE") & ","
+            ' Only numeric values from the controls are joined into the text. The strings go through
+            ' parameters.
+            objCmd.CommandText &= "IMP_AUTO=" & _
+                                        IIf(rbtnExpAuto.Checked = True, "TRUE", "FALSE") & ","
 
-        objCmd.CommandText &= "INTERV=" & numtxtINTV.Value & ","
-        ' OleDb binds ? markers by position, so the AddWithValue calls must stay in the same order
-        ' as the markers.
-        objCmd.CommandText &= "MAILSRV=?,"
-        objCmd.Parameters.AddWithValue("@MAILSRV", txtMsvrAddr.Text)
-        objCmd.CommandText &= "USERID=?,"
-        objCmd.Parameters.AddWithValue("@USERID", txtSVRUserID.Text)
-        objCmd.CommandText &= "PASSWD=?,"
-        objCmd.Parameters.AddWithValue("@PASSWD", txtSVRUsrPSW.Text)
-        ' There is no WHERE clause, so every row in the table is updated.
-        objCmd.CommandText &= "PORT=" & numtxtMsvrPort.Value & ";"
+            objCmd.CommandText &= "INTERV=" & numtxtINTV.Value & ","
+            ' OleDb binds ? markers by position, so the AddWithValue calls must stay in the same order
+            ' as the markers.
+            objCmd.CommandText &= "MAILSRV=?,"
+            objCmd.Parameters.AddWithValue("@MAILSRV", txtMsvrAddr.Text)
+            objCmd.CommandText &= "USERID=?,"
+            objCmd.Parameters.AddWithValue("@USERID", txtSVRUserID.Text)
+            objCmd.CommandText &= "PASSWD=?,"
+            objCmd.Parameters.AddWithValue("@PASSWD", txtSVRUsrPSW.Text)
+            ' There is no WHERE clause, so every row in the table is updated.
+            objCmd.CommandText &= "PORT=" & numtxtMsvrPort.Value & ";"
 
-        objCmd.ExecuteNonQuery()
-        objCon.Close()
+            objCmd.ExecuteNonQuery()
+        Finally
+            objCon.Close()
 
-        objCmd.Dispose()
-        objCon.Dispose()
+            objCmd.Dispose()
+            objCon.Dispose()
+        End Try
 
     End Sub
 End Class

@@ -218,71 +218,77 @@ Public Class frmSettings3
 		dbp.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DBPath & glbEmailinfDB & ";Jet OLEDB:Database Password=<DB_PASSWORD>;"
 
 		dbp.Open()
+		Try
 
-		cmd.Connection = dbp
+			cmd.Connection = dbp
+			' The save is one transaction. If a statement throws, dbp.Close in Finally rolls it
+			' back, so the EMAIL_INF2 rows deleted below are not lost.
+			cmd.Transaction = dbp.BeginTransaction()
 
-		'EMAIL_INF1テーブルを更新サーバー関連設定をデータベースに書き込む
-		cmd.CommandText = "UPDATE EMAIL_INF1 SET "
-		cmd.CommandText &= "MAILSRV=?, "
-		cmd.CommandText &= "PORT=" & numtxtMsvrPortS.Value & ", "
-		cmd.CommandText &= "ACCOUNT=?, "
-		cmd.CommandText &= "PWD=?, "
-		cmd.CommandText &= "FROMADDR=? "
-		' OLE DB parameters bind by position, not by name. The five AddWithValue calls below must
-		' stay in the same order as the five ? marks: MAILSRV, ACCOUNT, PWD, FROMADDR, ID. PORT is
-		' written into the text and takes no slot.
-		cmd.CommandText &= "WHERE [ID]=?;"
-		cmd.Parameters.AddWithValue("@MAILSRV", txtMsvrAddrS.Text)
-		cmd.Parameters.AddWithValue("@ACCOUNT", txtSVRUserID.Text)
-		cmd.Parameters.AddWithValue("@PWD", txtSVRUsrPSW.Text)
-		cmd.Parameters.AddWithValue("@FROMADDR", txtFromADDR.Text)
-		cmd.Parameters.AddWithValue("@ID", cmdUserN)
-		cmd.ExecuteNonQuery()
-		cmd.Parameters.Clear()
-
-
-		'EMAIL_INF2テーブル更新 - list内容を書き込む
-		'list内容をデータベースにいったん全件削除して、
-		cmd.CommandText = "DELETE * FROM EMAIL_INF2"
-		' Every row is deleted first and then re-inserted one at a time. If an insert throws
-		' partway through, the rows deleted here are not put back.
-		cmd.ExecuteNonQuery()
-
-		'１件ずつ書き込む
-		For i = 0 To sprData.Sheets(0).RowCount - 1
-			cmd.CommandText = "INSERT INTO EMAIL_INF2 (SHIP_CODE, [To], CC1, CC2, CC3)"
-			cmd.CommandText &= "VALUES (?,"
-			cmd.CommandText &= " ?,"
-			cmd.CommandText &= " ?,"
-			cmd.CommandText &= " ?,"
-			cmd.CommandText &= " ?)"
-			cmd.Parameters.Clear()
-			' CStr of an empty cell gives Nothing, and appending "" turns it into "". Blank cells
-			' are therefore stored as empty strings.
-			cmd.Parameters.AddWithValue("@SHIP_CODE", CStr(sprData.Sheets(0).GetValue(i, 0)) & "")
-			cmd.Parameters.AddWithValue("@To", CStr(sprData.Sheets(0).GetValue(i, 1)) & "")
-			cmd.Parameters.AddWithValue("@CC1", CStr(sprData.Sheets(0).GetValue(i, 2)) & "")
-			cmd.Parameters.AddWithValue("@CC2", CStr(sprData.Sheets(0).GetValue(i, 3)) & "")
-			cmd.Parameters.AddWithValue("@CC3", CStr(sprData.Sheets(0).GetValue(i, 4)) & "")
+			'EMAIL_INF1テーブルを更新サーバー関連設定をデータベースに書き込む
+			cmd.CommandText = "UPDATE EMAIL_INF1 SET "
+			cmd.CommandText &= "MAILSRV=?, "
+			cmd.CommandText &= "PORT=" & numtxtMsvrPortS.Value & ", "
+			cmd.CommandText &= "ACCOUNT=?, "
+			cmd.CommandText &= "PWD=?, "
+			cmd.CommandText &= "FROMADDR=? "
+			' OLE DB parameters bind by position, not by name. The five AddWithValue calls below must
+			' stay in the same order as the five ? marks: MAILSRV, ACCOUNT, PWD, FROMADDR, ID. PORT is
+			' written into the text and takes no slot.
+			cmd.CommandText &= "WHERE [ID]=?;"
+			cmd.Parameters.AddWithValue("@MAILSRV", txtMsvrAddrS.Text)
+			cmd.Parameters.AddWithValue("@ACCOUNT", txtSVRUserID.Text)
+			cmd.Parameters.AddWithValue("@PWD", txtSVRUsrPSW.Text)
+			cmd.Parameters.AddWithValue("@FROMADDR", txtFromADDR.Text)
+			cmd.Parameters.AddWithValue("@ID", cmdUserN)
 			cmd.ExecuteNonQuery()
-		Next
-		cmd.Parameters.Clear()
+			cmd.Parameters.Clear()
 
-		'EMAIL_INF3テーブル更新
-		'サーバー関連設定(POP3)をデータベースに書き込む
-		cmd.CommandText = "UPDATE EMAIL_INF3 SET "
-		cmd.CommandText &= "MAILSRV=?, "
-		' This UPDATE has no WHERE clause, so it writes every row of EMAIL_INF3. Loading reads
-		' only the first one.
-		cmd.CommandText &= "PORT=" & numtxtMsvrPortP.Value & ";"
-		cmd.Parameters.AddWithValue("@MAILSRV", txtMsvrAddrP.Text)
-		cmd.ExecuteNonQuery()
-		cmd.Parameters.Clear()
 
-		dbp.Close()
+			'EMAIL_INF2テーブル更新 - list内容を書き込む
+			'list内容をデータベースにいったん全件削除して、
+			cmd.CommandText = "DELETE * FROM EMAIL_INF2"
+			' Every row is deleted first and then re-inserted one at a time. If an insert throws
+			' partway through, the rollback puts the rows deleted here back.
+			cmd.ExecuteNonQuery()
 
-		cmd.Dispose()
-		dbp.Dispose()
+			'１件ずつ書き込む
+			For i = 0 To sprData.Sheets(0).RowCount - 1
+				cmd.CommandText = "INSERT INTO EMAIL_INF2 (SHIP_CODE, [To], CC1, CC2, CC3)"
+				cmd.CommandText &= "VALUES (?,"
+				cmd.CommandText &= " ?,"
+				cmd.CommandText &= " ?,"
+				cmd.CommandText &= " ?,"
+				cmd.CommandText &= " ?)"
+				cmd.Parameters.Clear()
+				' CStr of an empty cell gives Nothing, and appending "" turns it into "". Blank cells
+				' are therefore stored as empty strings.
+				cmd.Parameters.AddWithValue("@SHIP_CODE", CStr(sprData.Sheets(0).GetValue(i, 0)) & "")
+				cmd.Parameters.AddWithValue("@To", CStr(sprData.Sheets(0).GetValue(i, 1)) & "")
+				cmd.Parameters.AddWithValue("@CC1", CStr(sprData.Sheets(0).GetValue(i, 2)) & "")
+				cmd.Parameters.AddWithValue("@CC2", CStr(sprData.Sheets(0).GetValue(i, 3)) & "")
+				cmd.Parameters.AddWithValue("@CC3", CStr(sprData.Sheets(0).GetValue(i, 4)) & "")
+				cmd.ExecuteNonQuery()
+			Next
+			cmd.Parameters.Clear()
+
+			'EMAIL_INF3テーブル更新
+			'サーバー関連設定(POP3)をデータベースに書き込む
+			cmd.CommandText = "UPDATE EMAIL_INF3 SET "
+			cmd.CommandText &= "MAILSRV=?, "
+			' This UPDATE has no WHERE clause, so it writes every row of EMAIL_INF3. Loading reads
+			' only the first one.
+			cmd.CommandText &= "PORT=" & numtxtMsvrPortP.Value & ";"
+			cmd.Parameters.AddWithValue("@MAILSRV", txtMsvrAddrP.Text)
+			cmd.ExecuteNonQuery()
+			cmd.Parameters.Clear()
+			cmd.Transaction.Commit()
+		Finally
+			dbp.Close()
+
+			cmd.Dispose()
+			dbp.Dispose()
+		End Try
 
 	End Sub
 

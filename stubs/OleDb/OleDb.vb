@@ -15,12 +15,25 @@ Namespace Global.System.Data.OleDb
             Sqlite.Open()
         End Sub
 
+        ''' <summary>Closing with a transaction that was not committed rolls it back, as OleDb does.</summary>
         Public Sub Close()
             If Sqlite IsNot Nothing Then Sqlite.Close()
         End Sub
 
+        Public Function BeginTransaction() As OleDbTransaction
+            Return New OleDbTransaction With {.Sqlite = Sqlite.BeginTransaction()}
+        End Function
+
         Public Sub Dispose()
             Close()
+        End Sub
+    End Class
+
+    Public Class OleDbTransaction
+        Friend Sqlite As SqliteTransaction
+
+        Public Sub Commit()
+            Sqlite.Commit()
         End Sub
     End Class
 
@@ -41,6 +54,7 @@ Namespace Global.System.Data.OleDb
     Public Class OleDbCommand
         Public Property Connection As OleDbConnection
         Public Property CommandText As String
+        Public Property Transaction As OleDbTransaction
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Friend Function ToSqlite() As SqliteCommand

@@ -50,6 +50,10 @@ Public Class FormTests
         Return db.Rows("SELECT * FROM EMAIL_INF2 ORDER BY SHIP_CODE")
     End Function
 
+    Private Shared Function AllRows(ByVal db As TestDb) As String
+        Return db.Rows("SELECT * FROM EMAIL_INF1") & ShipRows(db) & db.Rows("SELECT * FROM EMAIL_INF3")
+    End Function
+
     <Fact>
     Public Sub SettingsLoadsTheMailBoxAndTheShipsWithTheCursorOffShipCode()
         Dim db As TestDb = TestDb.WithUserAndShips()
@@ -225,8 +229,7 @@ Public Class FormTests
     <InlineData(3)>
     Public Sub CloseWithoutSaveWritesNothing(ByVal dialog As Integer)
         Dim db As TestDb = TestDb.WithUserAndShips()
-        Dim tables As Func(Of String) = Function() db.Rows("SELECT * FROM EMAIL_INF1") & ShipRows(db) & db.Rows("SELECT * FROM EMAIL_INF3")
-        Dim before As String = tables()
+        Dim before As String = AllRows(db)
         Dim form As Form = NewDialog(dialog)
 
         Dim result As DialogResult = TestDb.Show(form, Sub()
@@ -237,7 +240,32 @@ Public Class FormTests
                                                        End Sub)
 
         Assert.Equal(DialogResult.OK, result)
-        Assert.Equal(before, tables())
+        Assert.Equal(before, AllRows(db))
+    End Sub
+
+    <Theory>
+    <InlineData(1)>
+    <InlineData(3)>
+    Public Sub SaveThatFailsPartwayKeepsEveryStoredRow(ByVal dialog As Integer)
+        Dim db As TestDb = TestDb.WithUserAndShips()
+        ' The second ship's insert fails, as a locked file or an over-long value would make it.
+        db.Exec("EmailInf.mdb", "CREATE TRIGGER fail BEFORE INSERT ON EMAIL_INF2 WHEN NEW.SHIP_CODE = 'S002' BEGIN SELECT RAISE(ABORT, 'insert failed'); END")
+        Dim before As String = AllRows(db)
+        Dim form As Form = NewDialog(dialog)
+        Dim thrown As Exception = Nothing
+
+        TestDb.Show(form, Sub()
+                              TypeEnter(form, "new@ship")
+                              Try
+                                  CType(form.Controls.Find("btnSave", True).Single(), Button).PerformClick()
+                              Catch ex As Exception
+                                  thrown = ex
+                              End Try
+                              CType(form.Controls.Find("btnClose", True).Single(), Button).PerformClick()
+                          End Sub)
+
+        Assert.Contains("insert failed", thrown.Message)
+        Assert.Equal(before, AllRows(db))
     End Sub
 
 End Class
