@@ -50,10 +50,10 @@ Public Class frmSettings
         '---------------------------------------------------------------------------
         '  Key Mapping 指定による処理
         '---------------------------------------------------------------------------
-        Dim InpukMp As New FarPoint.Win.Spread.InputMap
-        InpukMp = sprData.GetInputMap(FarPoint.Win.Spread.InputMapMode.WhenAncestorOfFocused)
+        Dim inputMap As New FarPoint.Win.Spread.InputMap
+        inputMap = sprData.GetInputMap(FarPoint.Win.Spread.InputMapMode.WhenAncestorOfFocused)
         ' Enter is given no spread action, so the KeyPress handler below controls cursor movement.
-        InpukMp.Put(New FarPoint.Win.Spread.Keystroke(Keys.Enter, Keys.None), FarPoint.Win.Spread.SpreadActions.None)
+        inputMap.Put(New FarPoint.Win.Spread.Keystroke(Keys.Enter, Keys.None), FarPoint.Win.Spread.SpreadActions.None)
 
     End Sub
 
