@@ -50,7 +50,7 @@ Public Class frmSettings
         '---------------------------------------------------------------------------
         '  Key Mapping 指定による処理
         '---------------------------------------------------------------------------
-        Dim inputMap As New FarPoint.Win.Spread.InputMap
+        Dim inputMap As FarPoint.Win.Spread.InputMap
         inputMap = sprData.GetInputMap(FarPoint.Win.Spread.InputMapMode.WhenAncestorOfFocused)
         ' Enter is given no spread action, so the KeyPress handler below controls cursor movement.
         inputMap.Put(New FarPoint.Win.Spread.Keystroke(Keys.Enter, Keys.None), FarPoint.Win.Spread.SpreadActions.None)

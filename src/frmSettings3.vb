@@ -19,7 +19,7 @@ Public Class frmSettings3
 	Dim prv_KeyEventMapping As Boolean = False
 
 	Private Sub frmSettings3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim mp As InputMap = New InputMap()
+        Dim mp As InputMap
         Dim buf As New Text.StringBuilder(256)
 
         Me.Text = glbAPPTITLE & " [Setting of E-mail]"
