@@ -119,12 +119,10 @@ Public Class frmSettings
     Private Sub sprData_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles sprData.KeyPress
         If sprData.EditModePermanent = False Then Exit Sub
 
-        Dim iKeyAsc As Integer = Asc(e.KeyChar)
-
         ' Enter moves right through columns 1 to 4. From column 4 it goes to column 1 of the next
         ' row, for example row 2 goes to row 3. From the last row it wraps to row 0.
-        Select Case iKeyAsc
-            Case 13
+        Select Case Asc(e.KeyChar)
+            Case Keys.Return
                 e.Handled = True
                 Select Case sprData.Sheets(0).ActiveColumnIndex
                     Case 1, 2, 3  'メール送信先１〜３
