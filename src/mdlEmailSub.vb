@@ -337,7 +337,6 @@ Public Module mdlEmailSub
         Dim objSelectFolder As Object
         Dim objApplication As Object
         Dim objNameSpace As Object
-        Dim str As String
 
         ' CreateObject attaches to a running Outlook or starts one.
         objApplication = CreateObject("Outlook.Application")
@@ -351,9 +350,7 @@ Public Module mdlEmailSub
             fncOutlookFolderBrowser = ""
 
         Else
-            str = objSelectFolder.FolderPath
-
-            fncOutlookFolderBrowser = str
+            fncOutlookFolderBrowser = objSelectFolder.FolderPath
         End If
     End Function
 
